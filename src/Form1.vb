@@ -10,8 +10,8 @@ Public Class Form1
     Dim WinNames1, WinNames2, StartSite As String
     Dim Function_Select As Integer
     Private Delegate Function EnumWindowsCallback(ByVal hWnd As IntPtr, ByVal lParam As IntPtr) As Boolean
-    Public Declare Function ShowWindow Lib "user32 " (ByVal hwnd As Integer, ByVal nCmdShow As Integer) As Integer
-    Private Declare Function EnumWindows Lib "user32 " (ByVal lpEnumFunc As EnumWindowsCallback, ByVal lParam As IntPtr) As Integer
+    Public Declare Function ShowWindow Lib "user32" (ByVal hwnd As Integer, ByVal nCmdShow As Integer) As Integer
+    Private Declare Function EnumWindows Lib "user32" (ByVal lpEnumFunc As EnumWindowsCallback, ByVal lParam As IntPtr) As Integer
     Public Declare Function FindWindow Lib "user32" Alias "FindWindowA" (ByVal lpClassName As String, ByVal lpWindowName As String) As Integer
     Private Declare Function GetWindowText Lib "user32" Alias "GetWindowTextA" (ByVal hwnd As IntPtr, ByVal lpString As String, ByVal cch As Integer) As Integer
     ''' <summary>
@@ -110,6 +110,7 @@ Public Class Form1
         Me.WindowState = FormWindowState.Normal
         MsgBox(Prompt_TextBox.Text, , "提示：")
 
+        Show_Win_hWnd = 0
         EnumWindows(New EnumWindowsCallback(AddressOf EnumWindowsProc), IntPtr.Zero)
 
         If InStr(p, WinNames1) <= 0 And InStr(p, WinNames2) <= 0 Then p = WinNames1
@@ -168,8 +169,12 @@ Public Class Form1
     End Sub
 
     Private Sub NotifyIcon1_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles NotifyIcon1.MouseClick
-        If Me.WindowState = FormWindowState.Minimized Then
+        ' Under Mono the ShowInTaskbar change in Form1_Resize recreates the minimized window, which
+        ' then reads as Normal. ShowInTaskbar still tells that it is minimized, and setting it back
+        ' recreates the window shown.
+        If Me.WindowState = FormWindowState.Minimized Or Not Me.ShowInTaskbar Then
             Me.WindowState = FormWindowState.Normal
+            Me.ShowInTaskbar = True
         Else
             Me.WindowState = FormWindowState.Minimized
         End If
