@@ -169,9 +169,9 @@ Public Class Form1
     End Sub
 
     Private Sub NotifyIcon1_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles NotifyIcon1.MouseClick
-        ' Under Mono the ShowInTaskbar change in Form1_Resize recreates the minimized window, which
-        ' then reads as Normal. ShowInTaskbar still tells that it is minimized, and setting it back
-        ' recreates the window shown.
+        ' Under Mono a minimized window may read as Normal once ShowInTaskbar has recreated it, and
+        ' restoring it raises no Resize. ShowInTaskbar still tells that it is minimized, and it is
+        ' set back here.
         If Me.WindowState = FormWindowState.Minimized Or Not Me.ShowInTaskbar Then
             Me.WindowState = FormWindowState.Normal
             Me.ShowInTaskbar = True

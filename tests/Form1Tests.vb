@@ -162,6 +162,7 @@ Public Class Form1Tests
         Answer(click, Function() Not form.ShowInTaskbar)
         Assert.False(form.ShowInTaskbar)
         Answer(click, Function() form.ShowInTaskbar)
+        Assert.True(form.ShowInTaskbar)
         Assert.Equal(FormWindowState.Normal, form.WindowState)
         Answer(click, Function() Not form.ShowInTaskbar)
         Assert.False(form.ShowInTaskbar)
