@@ -37,7 +37,6 @@ int EnumWindows(EnumWindowsProc callback, void *lParam)
     } else {
         if (list)
             XFree(list);
-        list = NULL;
         XQueryTree(dpy, root, &root, &parent, &children, &count);
     }
     for (i = 0; i < count; i++)
