@@ -48,7 +48,7 @@ Public Class Form1
         ' 15) * 1000 = 5415000. Each field holds at most two digits, so the largest value is
         ' 362439000. 604800000 is 7 days in milliseconds.
         Time_i = (CDbl(Hour_TextBox.Text) * 60 * 60 + CDbl(Minute_TextBox.Text) * 60 + CDbl(Seconds_TextBox.Text)) * 1000
-        If Time_i > 604800000 And Time_i < 0 Then
+        If Time_i > 604800000 Or Time_i < 0 Then
             MsgBox("本软件暂不支持时光倒流！且目前最大提醒时间仅支持于7天内，且关机失效。", , "提示：")
             Exit Sub
         End If
