@@ -2,7 +2,7 @@ Imports Microsoft.VisualBasic
 Imports System.Runtime.InteropServices
 
 Public Class Form1
-    Dim ExitWindwosA As New ExitWindwos
+    Dim ExitWindowsA As New ExitWindows
     Dim p As String
     Dim Show_Win_hWnd As Integer
     Dim Time_i As Long = 0
@@ -135,13 +135,13 @@ Public Class Form1
         Else
             Select Case Function_Select
                 Case 1
-                    ExitWindwosA.PowerOff()
+                    ExitWindowsA.PowerOff()
                 Case 2
-                    ExitWindwosA.Reboot()
+                    ExitWindowsA.Reboot()
                 Case 4
-                    ExitWindwosA.LogOff()
+                    ExitWindowsA.LogOff()
                 Case -2
-                    ExitWindwosA.Hibernate()
+                    ExitWindowsA.Hibernate()
                 Case Else
             End Select
         End If

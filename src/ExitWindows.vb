@@ -5,7 +5,7 @@ Imports System.Diagnostics
 ''' Powers off, reboots, logs off or hibernates the machine for the time-up choices of Form1.
 ''' Power off, reboot and hibernate need SeShutdownPrivilege, so it is enabled first.
 ''' </summary>
-Public Class ExitWindwos
+Public Class ExitWindows
     Const EWX_LOGOFF As Integer = 0
     Const EWX_REBOOT As Integer = 2
     Const EWX_POWEROFF As Integer = 8
