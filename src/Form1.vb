@@ -3,7 +3,7 @@ Imports System.Runtime.InteropServices
 
 Public Class Form1
     Dim ExitWindowsA As New ExitWindows
-    Dim p As String
+    Dim Win_Title As String
     Dim Show_Win_hWnd As Integer
     Dim Time_i As Long = 0
     Dim timer2_i As Integer
@@ -17,25 +17,25 @@ Public Class Form1
     ''' <summary>
     ''' EnumWindows callback, run once per top-level window. Returning False stops the enumeration,
     ''' so the first window whose title holds a keyword wins and its handle is left in
-    ''' Show_Win_hWnd. p holds the last title read.
+    ''' Show_Win_hWnd. Win_Title holds the last title read.
     ''' </summary>
     Public Function EnumWindowsProc(ByVal lhWnd As IntPtr, ByVal lParam As IntPtr) As Boolean
-        p = Space(512)
-        GetWindowText(lhWnd, p, 512)
+        Win_Title = Space(512)
+        GetWindowText(lhWnd, Win_Title, 512)
         ' WinNames2 falls back to WinNames1 when it is blank, so this only stops the search when
         ' the first keyword is empty.
         If WinNames1 = "" Or WinNames2 = "" Then
             Return False
-        ElseIf Strings.Left(p, 1) <> Chr(0) Then
+        ElseIf Strings.Left(Win_Title, 1) <> Chr(0) Then
             ' The first keyword is tried before the second, so a title holding both is matched on
             ' the first.
-            If InStr(p, WinNames1) > 0 Then
-                If p.Substring(Microsoft.VisualBasic.InStr(p, WinNames1) - 1, WinNames1.Length) = WinNames1 Then
+            If InStr(Win_Title, WinNames1) > 0 Then
+                If Win_Title.Substring(Microsoft.VisualBasic.InStr(Win_Title, WinNames1) - 1, WinNames1.Length) = WinNames1 Then
                     Show_Win_hWnd = lhWnd
                     Return False
                 End If
-            ElseIf InStr(p, WinNames2) > 0 Then
-                If p.Substring(Microsoft.VisualBasic.InStr(p, WinNames2) - 1, WinNames2.Length) = WinNames2 Then
+            ElseIf InStr(Win_Title, WinNames2) > 0 Then
+                If Win_Title.Substring(Microsoft.VisualBasic.InStr(Win_Title, WinNames2) - 1, WinNames2.Length) = WinNames2 Then
                     Show_Win_hWnd = lhWnd
                     Return False
                 End If
@@ -113,7 +113,7 @@ Public Class Form1
         Show_Win_hWnd = 0
         EnumWindows(New EnumWindowsCallback(AddressOf EnumWindowsProc), IntPtr.Zero)
 
-        If InStr(p, WinNames1) <= 0 And InStr(p, WinNames2) <= 0 Then p = WinNames1
+        If InStr(Win_Title, WinNames1) <= 0 And InStr(Win_Title, WinNames2) <= 0 Then Win_Title = WinNames1
         If Function_Select = 0 Then
             ' No matching window was found, so the path or web address is opened through the
             ' shell. An empty path does nothing.
