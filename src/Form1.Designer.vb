@@ -25,7 +25,7 @@ Partial Class Form1
         Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Form1))
         Me.RichTextBox1 = New System.Windows.Forms.RichTextBox()
-        Me.ExitButton = New System.Windows.Forms.Button()
+        Me.Help_Button = New System.Windows.Forms.Button()
         Me.Timer2_Label = New System.Windows.Forms.Label()
         Me.Seconds_TextBox = New System.Windows.Forms.TextBox()
         Me.Minute_TextBox = New System.Windows.Forms.TextBox()
@@ -65,16 +65,16 @@ Partial Class Form1
         Me.RichTextBox1.TabIndex = 19
         Me.RichTextBox1.Text = resources.GetString("RichTextBox1.Text")
         '
-        'ExitButton
+        'Help_Button
         '
-        Me.ExitButton.BackColor = System.Drawing.SystemColors.ButtonFace
-        Me.ExitButton.ImeMode = System.Windows.Forms.ImeMode.NoControl
-        Me.ExitButton.Location = New System.Drawing.Point(293, 136)
-        Me.ExitButton.Name = "ExitButton"
-        Me.ExitButton.Size = New System.Drawing.Size(75, 23)
-        Me.ExitButton.TabIndex = 18
-        Me.ExitButton.Text = "帮助"
-        Me.ExitButton.UseVisualStyleBackColor = False
+        Me.Help_Button.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Help_Button.ImeMode = System.Windows.Forms.ImeMode.NoControl
+        Me.Help_Button.Location = New System.Drawing.Point(293, 136)
+        Me.Help_Button.Name = "Help_Button"
+        Me.Help_Button.Size = New System.Drawing.Size(75, 23)
+        Me.Help_Button.TabIndex = 18
+        Me.Help_Button.Text = "帮助"
+        Me.Help_Button.UseVisualStyleBackColor = False
         '
         'Timer2_Label
         '
@@ -339,7 +339,7 @@ Partial Class Form1
         Me.Controls.Add(Me.WinNames1_TextBox)
         Me.Controls.Add(Me.WinNames1_Label)
         Me.Controls.Add(Me.RichTextBox1)
-        Me.Controls.Add(Me.ExitButton)
+        Me.Controls.Add(Me.Help_Button)
         Me.Controls.Add(Me.Timer2_Label)
         Me.Controls.Add(Me.Seconds_TextBox)
         Me.Controls.Add(Me.Minute_TextBox)
@@ -358,7 +358,7 @@ Partial Class Form1
 
     End Sub
     Friend WithEvents RichTextBox1 As System.Windows.Forms.RichTextBox
-    Friend WithEvents ExitButton As System.Windows.Forms.Button
+    Friend WithEvents Help_Button As System.Windows.Forms.Button
     Friend WithEvents Timer2_Label As System.Windows.Forms.Label
     Friend WithEvents Seconds_TextBox As System.Windows.Forms.TextBox
     Friend WithEvents Minute_TextBox As System.Windows.Forms.TextBox

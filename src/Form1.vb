@@ -156,7 +156,7 @@ Public Class Form1
         Timer2_Label.Text = "还剩：" & timer2_i.ToString & "秒结束计时"
         timer2_i -= 1
     End Sub
-    Private Sub ExitButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitButton.Click
+    Private Sub Help_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Help_Button.Click
         MsgBox("本软件提供简单计时功能，点击开始计时并于" & vbCr & vbCr _
                & "时间到后执行计时前所选择的功能任务，其中" & vbCr & vbCr _
                & "操作窗口程序如指定窗口存在口存在则最大化" & vbCr & vbCr _

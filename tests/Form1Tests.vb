@@ -150,7 +150,7 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub HelpShowsTheHelpBox()
-        Dim texts = Answer(AddressOf form.ExitButton.PerformClick, Function() True, ok)
+        Dim texts = Answer(AddressOf form.Help_Button.PerformClick, Function() True, ok)
         Assert.StartsWith("本软件提供简单计时功能", Assert.Single(texts))
     End Sub
 
