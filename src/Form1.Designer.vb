@@ -47,7 +47,7 @@ Partial Class Form1
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog()
         Me.Function_SystemClose_RadioButton = New System.Windows.Forms.RadioButton()
         Me.Function_SystemReboot_RadioButton = New System.Windows.Forms.RadioButton()
-        Me.Function_SystemCancellation_RadioButton = New System.Windows.Forms.RadioButton()
+        Me.Function_SystemLogOff_RadioButton = New System.Windows.Forms.RadioButton()
         Me.Function_Function_RadioButton = New System.Windows.Forms.RadioButton()
         Me.Function_Label = New System.Windows.Forms.Label()
         Me.Function_SystemHibernate_RadioButton = New System.Windows.Forms.RadioButton()
@@ -254,15 +254,15 @@ Partial Class Form1
         Me.Function_SystemReboot_RadioButton.Text = "重启"
         Me.Function_SystemReboot_RadioButton.UseVisualStyleBackColor = True
         '
-        'Function_SystemCancellation_RadioButton
+        'Function_SystemLogOff_RadioButton
         '
-        Me.Function_SystemCancellation_RadioButton.AutoSize = True
-        Me.Function_SystemCancellation_RadioButton.Location = New System.Drawing.Point(162, 12)
-        Me.Function_SystemCancellation_RadioButton.Name = "Function_SystemCancellation_RadioButton"
-        Me.Function_SystemCancellation_RadioButton.Size = New System.Drawing.Size(47, 16)
-        Me.Function_SystemCancellation_RadioButton.TabIndex = 29
-        Me.Function_SystemCancellation_RadioButton.Text = "注销"
-        Me.Function_SystemCancellation_RadioButton.UseVisualStyleBackColor = True
+        Me.Function_SystemLogOff_RadioButton.AutoSize = True
+        Me.Function_SystemLogOff_RadioButton.Location = New System.Drawing.Point(162, 12)
+        Me.Function_SystemLogOff_RadioButton.Name = "Function_SystemLogOff_RadioButton"
+        Me.Function_SystemLogOff_RadioButton.Size = New System.Drawing.Size(47, 16)
+        Me.Function_SystemLogOff_RadioButton.TabIndex = 29
+        Me.Function_SystemLogOff_RadioButton.Text = "注销"
+        Me.Function_SystemLogOff_RadioButton.UseVisualStyleBackColor = True
         '
         'Function_Function_RadioButton
         '
@@ -328,7 +328,7 @@ Partial Class Form1
         Me.Controls.Add(Me.Function_SystemHibernate_RadioButton)
         Me.Controls.Add(Me.Function_Label)
         Me.Controls.Add(Me.Function_Function_RadioButton)
-        Me.Controls.Add(Me.Function_SystemCancellation_RadioButton)
+        Me.Controls.Add(Me.Function_SystemLogOff_RadioButton)
         Me.Controls.Add(Me.Function_SystemReboot_RadioButton)
         Me.Controls.Add(Me.Function_SystemClose_RadioButton)
         Me.Controls.Add(Me.Select_File_Button)
@@ -380,7 +380,7 @@ Partial Class Form1
     Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
     Friend WithEvents Function_SystemClose_RadioButton As System.Windows.Forms.RadioButton
     Friend WithEvents Function_SystemReboot_RadioButton As System.Windows.Forms.RadioButton
-    Friend WithEvents Function_SystemCancellation_RadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents Function_SystemLogOff_RadioButton As System.Windows.Forms.RadioButton
     Friend WithEvents Function_Function_RadioButton As System.Windows.Forms.RadioButton
     Friend WithEvents Function_Label As System.Windows.Forms.Label
     Friend WithEvents Function_SystemHibernate_RadioButton As System.Windows.Forms.RadioButton

@@ -75,7 +75,7 @@ Public Class Form1
             Function_Select = 1
         ElseIf Function_SystemReboot_RadioButton.Checked = True Then
             Function_Select = 2
-        ElseIf Function_SystemCancellation_RadioButton.Checked = True Then
+        ElseIf Function_SystemLogOff_RadioButton.Checked = True Then
             Function_Select = 4
         ElseIf Function_SystemHibernate_RadioButton.Checked = True Then
             Function_Select = -2

@@ -122,7 +122,7 @@ Public Class Form1Tests
         Dim log = Path.GetTempFileName()
         Environment.SetEnvironmentVariable("WINAPI_STUB_LOG", log)
         For Each choice In {form.Function_SystemClose_RadioButton, form.Function_SystemReboot_RadioButton,
-                            form.Function_SystemCancellation_RadioButton, form.Function_SystemHibernate_RadioButton}
+                            form.Function_SystemLogOff_RadioButton, form.Function_SystemHibernate_RadioButton}
             choice.PerformClick()
             TimeUp()
         Next
