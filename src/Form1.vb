@@ -232,7 +232,7 @@ Public Class Form1
     ''' An empty field becomes "0" and a leading zero is dropped, so "05" becomes "5". The caret is
     ''' moved to the end because replacing Text resets it.
     ''' </summary>
-    Private Sub Hour_TextBoxKeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Hour_TextBox.KeyUp
+    Private Sub Hour_TextBox_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Hour_TextBox.KeyUp
         If Hour_TextBox.Text = "" Then Hour_TextBox.Text = "0"
         If Hour_TextBox.Text(0) = "0" Then
             Hour_TextBox.Text = CDbl(Hour_TextBox.Text) + 0
