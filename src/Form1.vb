@@ -26,7 +26,7 @@ Public Class Form1
         ' the first keyword is empty.
         If WinNames1 = "" Or WinNames2 = "" Then
             Return False
-        ElseIf Strings.Left(Win_Title, 1) <> Chr(0) Then
+        ElseIf Strings.Left(Win_Title, 1) <> vbNullChar Then
             ' The first keyword is tried before the second, so a title holding both is matched on
             ' the first.
             If InStr(Win_Title, WinNames1) > 0 Then
@@ -53,9 +53,8 @@ Public Class Form1
             Exit Sub
         End If
         If Timer1.Enabled Then
-            ' 6 is the Yes result. Answering No keeps the running alarm and only minimizes the
-            ' form.
-            If MsgBox("确定取消前面的闹钟？", MsgBoxStyle.YesNo, "提示：") = 6 Then
+            ' Answering No keeps the running alarm and only minimizes the form.
+            If MsgBox("确定取消前面的闹钟？", MsgBoxStyle.YesNo, "提示：") = vbYes Then
                 Timer1.Enabled = False
             Else
                 Me.WindowState = FormWindowState.Minimized
@@ -193,12 +192,12 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Only digits and backspace (8) are accepted. With MaxLength 2, each field stays within 0 to
+    ''' Only digits and backspace are accepted. With MaxLength 2, each field stays within 0 to
     ''' 99.
     ''' </summary>
     Private Sub Hour_TextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Hour_TextBox.KeyPress
         If Not Char.IsDigit(e.KeyChar) Then
-            If CStr(e.KeyChar) = Chr(&H8) Then
+            If e.KeyChar = ControlChars.Back Then
                 e.Handled = False
             Else
                 e.Handled = True
@@ -208,7 +207,7 @@ Public Class Form1
     End Sub
     Private Sub Minute_TextBox_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Minute_TextBox.KeyPress
         If Not Char.IsDigit(e.KeyChar) Then
-            If CStr(e.KeyChar) = Chr(&H8) Then
+            If e.KeyChar = ControlChars.Back Then
                 e.Handled = False
             Else
                 e.Handled = True
@@ -219,7 +218,7 @@ Public Class Form1
 
     Private Sub Seconds_TextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Seconds_TextBox.KeyPress
         If Not Char.IsDigit(e.KeyChar) Then
-            If CStr(e.KeyChar) = Chr(&H8) Then
+            If e.KeyChar = ControlChars.Back Then
                 e.Handled = False
             Else
                 e.Handled = True
