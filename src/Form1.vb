@@ -30,12 +30,12 @@ Public Class Form1
             ' The first keyword is tried before the second, so a title holding both is matched on
             ' the first.
             If InStr(Win_Title, WinNames1) > 0 Then
-                If Win_Title.Substring(Microsoft.VisualBasic.InStr(Win_Title, WinNames1) - 1, WinNames1.Length) = WinNames1 Then
+                If Win_Title.Substring(InStr(Win_Title, WinNames1) - 1, WinNames1.Length) = WinNames1 Then
                     Show_Win_hWnd = lhWnd
                     Return False
                 End If
             ElseIf InStr(Win_Title, WinNames2) > 0 Then
-                If Win_Title.Substring(Microsoft.VisualBasic.InStr(Win_Title, WinNames2) - 1, WinNames2.Length) = WinNames2 Then
+                If Win_Title.Substring(InStr(Win_Title, WinNames2) - 1, WinNames2.Length) = WinNames2 Then
                     Show_Win_hWnd = lhWnd
                     Return False
                 End If
@@ -234,7 +234,7 @@ Public Class Form1
     Private Sub Hour_TextBox_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Hour_TextBox.KeyUp
         If Hour_TextBox.Text = "" Then Hour_TextBox.Text = "0"
         If Hour_TextBox.Text(0) = "0" Then
-            Hour_TextBox.Text = CDbl(Hour_TextBox.Text) + 0
+            Hour_TextBox.Text = CDbl(Hour_TextBox.Text)
             Hour_TextBox.SelectionStart = Hour_TextBox.Text.Length
         End If
     End Sub
@@ -242,7 +242,7 @@ Public Class Form1
     Private Sub Minute_TextBox_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Minute_TextBox.KeyUp
         If Minute_TextBox.Text = "" Then Minute_TextBox.Text = "0"
         If Minute_TextBox.Text(0) = "0" Then
-            Minute_TextBox.Text = CDbl(Minute_TextBox.Text) + 0
+            Minute_TextBox.Text = CDbl(Minute_TextBox.Text)
             Minute_TextBox.SelectionStart = Minute_TextBox.Text.Length
         End If
     End Sub
@@ -250,7 +250,7 @@ Public Class Form1
     Private Sub Seconds_TextBox_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Seconds_TextBox.KeyUp
         If Seconds_TextBox.Text = "" Then Seconds_TextBox.Text = "0"
         If Seconds_TextBox.Text(0) = "0" Then
-            Seconds_TextBox.Text = CDbl(Seconds_TextBox.Text) + 0
+            Seconds_TextBox.Text = CDbl(Seconds_TextBox.Text)
             Seconds_TextBox.SelectionStart = Seconds_TextBox.Text.Length
         End If
     End Sub
